@@ -62,12 +62,14 @@ Partial Public Class Form1
     ''' ImageList1 image and the tables used by the handlers and obnov.
     ''' </summary>
     Public vl As Integer
+    ' Standings layout chosen by MenuItem21 (1) and MenuItem22 (2).
+    Public vv As Integer = 1
 
     ''' <summary>
     ''' dir is the local root, sezon the season folder under both it and the server path, and Gsite
     ''' the server base address.
     ''' </summary>
-    Public dir As String
+    Public dir As String = Application.StartupPath
     Public Gsite As String
     Public sezon As String
 
@@ -276,7 +278,7 @@ Partial Public Class Form1
     ''' Redraws standings for the current league using the filter text in ComboBox1; nothing happens
     ''' if vl is outside 1 to 5.
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         If vl = 1 Then liga(lKHL, ComboBox1.Text)
         If vl = 2 Then liga(lNHL, ComboBox1.Text)
         If vl = 3 Then liga(lVRL, ComboBox1.Text)
@@ -287,7 +289,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Redraws games for the current league using ComboBox2's text.
     ''' </summary>
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         If vl = 1 Then games(gKHL, ComboBox2.Text)
         If vl = 2 Then games(gNHL, ComboBox2.Text)
         If vl = 3 Then games(gVRL, ComboBox2.Text)
@@ -586,14 +588,14 @@ Partial Public Class Form1
     ''' <summary>
     ''' Shows league 1, KHL; MenuItem5 is the item that vid checks for v = 1.
     ''' </summary>
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         vid(1)
     End Sub
 
     ''' <summary>
     ''' Shows league 2, NHL, and checks MenuItem6.
     ''' </summary>
-    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         vid(2)
     End Sub
 

@@ -19,7 +19,7 @@ Partial Public Class Form1
     ''' Team names containing a hyphen, which stattist matches whole because its name parsing stops
     ''' at the first "-".
     ''' </summary>
-    Public isklNHL() As String
+    Public isklNHL(6) As String
 
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
@@ -181,7 +181,7 @@ Partial Public Class Form1
         scrOpr()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim regkey As RegistryKey
         Dim skey As RegistryKey
         regkey = Registry.LocalMachine
@@ -203,6 +203,7 @@ Partial Public Class Form1
         c_op.shs = Val(skey.GetValue("shs", "0"))
         c_op.sezon = Val(skey.GetValue("sezon", "1"))
         c_op.razmer = Val(skey.GetValue("razmer", "0"))
+        Gsite = skey.GetValue("gsite", "http://localhost:8080")
         ' The stored folder defaults to the current dir field and replaces it only if it exists on
         ' disk, so a stale path is ignored.
         c_op.dir = skey.GetValue("dir", dir)
@@ -283,21 +284,21 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         ' League numbers here match MenuItem3_Click: 3 is vrl and 4 is mhl.
         vid(3)
     End Sub
 
-    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
         vid(4)
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         obnov()
 
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         ' Refreshes every enabled league from 5 down to 1. Each pass sets vl before vid and obnov,
         ' so the last enabled league (the lowest number) stays selected and displayed.
         If c_op.hsm <> 0 Then vl = 5 : vid(5) : obnov()
@@ -398,7 +399,7 @@ Partial Public Class Form1
 #Region "Обработка даты"
 
 
-    Private Sub ListBox2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListBox2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox2.SelectedIndexChanged
         ' Statistics open only for leagues 1 and 2, with the statistics option on and wm5 off.
         If (vl = 1 Or vl = 2) And c_op.statistika = 1 And c_op.wm5 = 0 Then
             ' ListBox2 entries are passed as they are, so they must already start with the
@@ -407,7 +408,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
         If (vl = 1 Or vl = 2) And c_op.statistika = 1 And c_op.wm5 = 0 Then
             ' ListBox1 entries lack a date, so the picker's date is prepended in the same
             ' 10-character dd.MM.yyyy form with one space, matching stattist's offsets.

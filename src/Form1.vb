@@ -99,6 +99,18 @@ Partial Public Class Form1
             Return False
         End If
     End Function
+
+    ' Windows CE has no urlmon: an HTTP download to the file, 0 on success, 1 on any failure.
+    Private Function URLDownloadToFile(ByVal pCaller As Integer, ByVal szURL As String, ByVal szFileName As String, ByVal dwReserved As Integer, ByVal lpfnCB As Integer) As Integer
+        Try
+            Using wc As New System.Net.WebClient()
+                wc.DownloadFile(szURL, szFileName)
+            End Using
+            Return 0
+        Catch ex As Exception
+            Return 1
+        End Try
+    End Function
     'MY API/Windows CE-APIs Ende
 
 #End Region
@@ -268,7 +280,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
         Dim ds As String
         ' The date is formatted as "dd.MM.yyyy" so it compares as plain text with column 0 of the
         ' game data.
