@@ -39,12 +39,33 @@ Public Class App
         File.WriteAllLines(Path.Combine(Dir, name), lines)
     End Sub
 
-    ''' <summary>The KHL's three files, with two games today (one not played) and one earlier.</summary>
-    Public Sub Khl(Optional ByVal season As String = "2010-2011", Optional ByVal cska As String = "3")
-        Write(season & "/games.txt", "14.12.2026,ЦСКА,СКА," & cska & ",2,ОТ", Day & ",Ак Барс,Салават Юлаев,0,0,", Day & ",СКА,Ак Барс,1,4,")
-        Write(season & "/liga.txt", "СКА,30,60,90,50,Боброва,20,5,3,2,0,0", "ЦСКА,30,55,80,60,Тарасова,18,4,4,3,1,0", _
+    ''' <summary>A league's three files in folder (suffix "" is the KHL): two games today (one not played), one earlier.</summary>
+    Public Sub League(Optional ByVal folder As String = "2010-2011", Optional ByVal suffix As String = "", Optional ByVal cska As String = "3")
+        Write(folder & "/games" & suffix & ".txt", "14.12.2026,ЦСКА,СКА," & cska & ",2,ОТ", Day & ",Ак Барс,Салават Юлаев,0,0,", Day & ",СКА,Ак Барс,1,4,")
+        Write(folder & "/liga" & suffix & ".txt", "СКА,30,60,90,50,Боброва,20,5,3,2,0,0", "ЦСКА,30,55,80,60,Тарасова,18,4,4,3,1,0", _
               "Ак Барс,30,50,85,70,Харламова,16,5,5,2,2,0", "Салават Юлаев,30,45,70,70,Чернышева,15,3,3,6,3,0")
-        Write(season & "/ploff.txt", "01.03.2011,1/4,СКА,ЦСКА,2,1,,3,2", "02.03.2011,1/2,Ак Барс,Салават Юлаев,0,1,,1,2")
+        Write(folder & "/ploff" & suffix & ".txt", "01.03.2011,1/4,СКА,ЦСКА,2,1,,3,2", "02.03.2011,1/2,Ак Барс,Салават Юлаев,0,1,,1,2")
+    End Sub
+
+    ''' <summary>Starts the stand-in server on a free port, serving Dir/srv, and points gsite at it.</summary>
+    Public Sub Serve()
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim port = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Dim t As New Threading.Thread(Sub() Stubs.Server.Main({CStr(port), Path.Combine(Dir, "srv")})) With {.IsBackground = True}
+        t.Start()
+        Key().SetValue("gsite", "http://127.0.0.1:" & port)
+        For i = 1 To 100
+            Try
+                Using w As New Net.WebClient()
+                    w.DownloadString("http://127.0.0.1:" & port & "/pub/666.php")
+                End Using
+                Exit For
+            Catch ex As Net.WebException
+                Threading.Thread.Sleep(50)
+            End Try
+        Next
     End Sub
 
     Public Function Start() As Form1

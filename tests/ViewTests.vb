@@ -20,7 +20,7 @@ Public Class ViewTests
 
     <Fact> Public Sub LeagueMenuSwitchesLeaguesAndRenamesTeams()
         Using a As New App("ЦСКА", "ЦСКА Москва")
-            a.Khl()
+            a.League()
             a.Write("2010-2011/ligaVRL.txt", "Торпедо,1,2,3,1,Запад,0,0,0,0,0,0")
             Dim f = a.Start()
             Assert.Equal("ЦСКА Москва", f.ListView1.Items(1).SubItems(1).Text)
@@ -35,7 +35,7 @@ Public Class ViewTests
 
     <Fact> Public Sub DatePickerListsThatDaysGames()
         Using a As New App()
-            a.Khl()
+            a.League()
             Dim f = a.Start()
             Assert.Equal({"Ак Барс - Салават Юлаев  ", "СКА - Ак Барс 1 - 4 "}, a.Items(f.ListBox1))
             f.DateTimePicker1.Value = New Date(2026, 12, 14)
@@ -45,7 +45,7 @@ Public Class ViewTests
 
     <Fact> Public Sub ConferenceFilterRanksItsTeams()
         Using a As New App()
-            a.Khl()
+            a.League()
             Dim f = a.Start()
             Assert.Equal({"Все", "Восточная", "Западная", "Боброва", "Тарасова", "Харламова", "Чернышева"}, f.ComboBox1.Items.Cast(Of String).ToArray())
             f.ComboBox1.SelectedIndex = 1
@@ -57,7 +57,7 @@ Public Class ViewTests
 
     <Fact> Public Sub TeamPickListsItsGames()
         Using a As New App()
-            a.Khl()
+            a.League()
             Dim f = a.Start()
             f.ComboBox2.SelectedItem = "ЦСКА"
             Assert.Equal({"14.12.2026 ЦСКА - СКА 3 - 2 ОТ"}, a.Items(f.ListBox2))
