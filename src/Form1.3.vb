@@ -155,10 +155,10 @@ Partial Public Class Form1
             ListBox3.Size = New System.Drawing.Size(788, 212)
         End If
 
-        ' Only shs = -1 restores saved column widths. Each default is the width just set above, so
+        ' Only shs = 1 restores saved column widths. Each default is the width just set above, so
         ' a missing value leaves that column as the layout chose. Str adds a leading space, which
         ' Val ignores when parsing back.
-        If (c_op.shs = -1) Then
+        If (c_op.shs = 1) Then
             Dim regkey As RegistryKey
             Dim skey As RegistryKey
             regkey = Registry.LocalMachine
@@ -177,7 +177,7 @@ Partial Public Class Form1
 
     Private Sub smenaScr()
         ' Re-runs the whole layout pass, including the registry column-width restore when shs =
-        ' -1.
+        ' 1.
         scrOpr()
     End Sub
 
@@ -416,5 +416,79 @@ Partial Public Class Form1
         End If
     End Sub
 
+    Private Sub ListBox3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox3.SelectedIndexChanged
+        If (vl = 1 Or vl = 2) And c_op.statistika = 1 And c_op.wm5 = 0 Then
+            stattist(ListBox3.Text)
+        End If
+    End Sub
+
 #End Region
+
+    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
+        If vl = 1 Then poff(poKHL, ComboBox4.Text)
+        If vl = 2 Then poff(poNHL, ComboBox4.Text)
+        If vl = 3 Then poff(poVRL, ComboBox4.Text)
+        If vl = 4 Then poff(poMHL, ComboBox4.Text)
+        If vl = 5 Then poff(poHSM, ComboBox4.Text)
+    End Sub
+
+    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox5.SelectedIndexChanged
+        c_op.razmer = ComboBox5.SelectedIndex
+        smenaScr()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        ' A file picked in the wanted folder gives that folder.
+        If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then TextBox2.Text = Path.GetDirectoryName(SaveFileDialog1.FileName)
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        ' Writes the values that Form1_Load reads, then runs it again so that they apply.
+        Dim skey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software", True).CreateSubKey("symevio\wt")
+        Dim names() As String = {"vseligi", "statistika", "khl", "nhl", "vrl", "mhl", "hsm", "wm5", "shs"}
+        Dim boxes() As CheckBox = {CheckBox2, CheckBox3, CheckBox4, CheckBox5, CheckBox6, CheckBox7, CheckBox8, CheckBox9, CheckBox10}
+        For i As Integer = 0 To 8
+            skey.SetValue(names(i), IIf(boxes(i).Checked, "1", "0"))
+        Next
+        skey.SetValue("autoobnov", IIf(CheckBox1.Checked, Trim(Str(Val(TextBox1.Text))), "0"))
+        skey.SetValue("liganazapusk", Trim(Str(ComboBox3.SelectedIndex + 1)))
+        skey.SetValue("razmer", Trim(Str(c_op.razmer)))
+        skey.SetValue("sezon", Trim(Str(c_op.sezon)))
+        skey.SetValue("dir", TextBox2.Text)
+        skey.Flush()
+        Form1_Load(sender, e)
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        ' Column widths as scrOpr reads them back.
+        Dim skey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software", True).CreateSubKey("symevio\wt")
+        For i As Integer = 0 To 5
+            skey.SetValue("st" & i, Str(ListView1.Columns(i).Width))
+        Next
+        skey.Flush()
+    End Sub
+
+    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
+        Me.Close()
+    End Sub
+
+    Private Sub MenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
+        c_op.sezon = 0 : sezon = "2009-2010"
+        MenuItem19.Checked = True : MenuItem20.Checked = False
+        vid(vl)
+    End Sub
+
+    Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
+        c_op.sezon = 1 : sezon = "2010-2011"
+        MenuItem19.Checked = False : MenuItem20.Checked = True
+        vid(vl)
+    End Sub
+
+    Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
+        vv = 1 : vid(vl)
+    End Sub
+
+    Private Sub MenuItem22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem22.Click
+        vv = 2 : vid(vl)
+    End Sub
 End Class

@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' Starts Form1 as the program does, on a registry key and a data folder made for the test, and
 ''' answers what it opens: a message box with Yes (its text goes to Said), a statistica dialog
-''' with StatAnswer (its lines go to Said).
+''' with StatAnswer (its lines go to Said), a file dialog with its accept button.
 ''' </summary>
 Public Class App
     Implements IDisposable
@@ -89,6 +89,8 @@ Public Class App
             ElseIf f.GetType().Name = "MessageBoxForm" Then
                 Said.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = DialogResult.Yes
+            ElseIf f.Modal Then
+                f.AcceptButton.PerformClick()
             End If
         Next
     End Sub
