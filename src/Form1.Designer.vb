@@ -215,6 +215,7 @@ Partial Public Class Form1
         '
         'Label2
         '
+        Me.Label2.Font = New System.Drawing.Font("Tahoma", 6.0!, System.Drawing.FontStyle.Regular)
         Me.Label2.Location = New System.Drawing.Point(143, 228)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(97, 20)
