@@ -68,4 +68,16 @@ Public Class UpdateTests
             Assert.False(File.Exists(Path.Combine(a.Dir, "2010-2011/stat/14.12.2026ЦСКА.txt")))
         End Using
     End Sub
+
+    <Fact> Public Sub StatisticsTheServerLacksAreReportedAndLeaveNoFile()
+        Using a As New App("statistika", "1")
+            a.League()
+            a.Serve()
+            Dim f = a.Start()
+            f.ComboBox2.SelectedItem = "ЦСКА"
+            f.ListBox2.SelectedIndex = 0
+            Assert.Equal({"Загрузить?", "Обновление не прошло, возможно этот матч еще не состоялся"}, a.Said)
+            Assert.Empty(Directory.GetFiles(Path.Combine(a.Dir, "2010-2011/stat")))
+        End Using
+    End Sub
 End Class
