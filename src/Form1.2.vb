@@ -311,10 +311,10 @@ Partial Public Class Form1
         st.ListBox1.Items.Clear()
 
         Dim i, ii, iii As Integer
-        ' Stays Nothing until the first changed row; on that row UBound throws and the Catch
-        ' creates a one-element array. Example: changes in rows 4 and 9 give (0)=4, then a ReDim
-        ' to 0..1 and (1)=9.
-        Dim sostoyavshiesia() As Integer
+        ' Starts empty (UBound -1), so an update with no changed game still lists the standings.
+        ' Each changed row adds one element. Example: changes in rows 4 and 9 give (0)=4, then a
+        ' ReDim to 0..1 and (1)=9.
+        Dim sostoyavshiesia(-1) As Integer
         For i = 0 To goMas.raz
             ' A game counts as changed when any of columns 3, 4 or 5 differs; Or evaluates all
             ' three comparisons.

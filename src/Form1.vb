@@ -37,10 +37,10 @@ Partial Public Class Form1
     ''' </summary>
     Public Function GZipDecompress(ByVal filename As String) As Boolean
         Dim stream As IO.FileStream
+        Dim FileOpen As IO.FileStream
         Try
 
             Dim bytInput As Byte()
-            Dim FileOpen As IO.FileStream
 
             'read bytes for Dezipping.
             Dim zipStream As New IO.MemoryStream()
@@ -56,8 +56,9 @@ Partial Public Class Form1
             'Create Gzip Object & read zipped Bytes.
             Dim offset, totalCount As Integer
             Dim Gzstream As New IO.Compression.GZipStream(zipStream, IO.Compression.CompressionMode.Decompress)
-            ' The output buffer is sized at twenty times the compressed length plus one byte, and
-            ' the whole decompressed result is held here before being written.
+            ' The output buffer starts at twenty times the compressed length plus one byte and doubles
+            ' whenever the next read might not fit; the whole decompressed result is held here
+            ' before being written.
             Dim tmpByte(bytInput.Length * 20) As Byte
 
             'open file to write the decompressed data
@@ -69,6 +70,7 @@ Partial Public Class Form1
             Do
                 ' Reads up to 100 bytes per pass, appending at offset, until the stream reports
                 ' zero bytes, which marks the end of the data.
+                If offset + 100 > tmpByte.Length Then ReDim Preserve tmpByte(tmpByte.Length * 2)
                 Dim bytesRead As Integer = Gzstream.Read(tmpByte, offset, 100)
                 If bytesRead = 0 Then
                     Exit Do
@@ -83,6 +85,7 @@ Partial Public Class Form1
             zipStream.Close()
             GZipDecompress = True
         Catch ex As Exception
+            If FileOpen IsNot Nothing Then FileOpen.Close()
             GZipDecompress = False
         End Try
         IO.File.Delete(filename)
@@ -348,18 +351,19 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Looks up a value named after the team under the Software key of the local machine and
-    ''' returns it as the new name, or the original name when no such value exists; the key is
-    ''' created if absent.
+    ''' returns it as the new name, or the original name when no such value or key exists; the
+    ''' key is opened read-only and closed again.
     ''' </summary>
     Public Function zam_nam(ByVal kname As String) As String
         Dim regKey As Microsoft.Win32.RegistryKey
         Dim regKey1 As Microsoft.Win32.RegistryKey
         regKey = Microsoft.Win32.Registry.LocalMachine
-        regKey1 = regKey.OpenSubKey("Software", True)
-        regKey1 = regKey1.CreateSubKey("symevio\wt")
+        regKey1 = regKey.OpenSubKey("Software\symevio\wt")
+        If regKey1 Is Nothing Then Return kname
         zam_nam = CStr(regKey1.GetValue(kname, kname))
         regKey1.Flush()
         regKey.Flush()
+        regKey1.Close()
     End Function
 
     ''' <summary>

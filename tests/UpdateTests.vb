@@ -42,16 +42,18 @@ Public Class UpdateTests
         End Using
     End Sub
 
-    <Fact> Public Sub UpdateWithAFileThatDoesNotUnpackFails()
+    <Fact> Public Sub UpdateUnpacksFilesPackedPastTwentyToOneAndFailsOnOnesThatDoNotUnpack()
         Using a As New App()
             a.League("srv/2010-2011")
-            ' Past twenty times its packed size, which GZipDecompress holds at the most.
             a.Write("srv/2010-2011/ploff.txt", Enumerable.Repeat("01.03.2011,1/4,СКА,ЦСКА,2,1,,3,2", 3000).ToArray())
             a.Serve()
             Dim f = a.Start()
             f.MenuItem2.PerformClick()
-            Assert.Equal({"Файлы обновления некорректы"}, a.Said)
-            Assert.Empty(f.ListView1.Items)
+            Assert.Empty(a.Said)
+            Assert.Equal(3000, f.ListBox3.Items.Count)
+            a.Write("srv/2010-2011/liga.gz", "not gzip")
+            f.MenuItem2.PerformClick()
+            Assert.Equal("Файлы обновления некорректы", a.Said(0))
         End Using
     End Sub
 
