@@ -16,16 +16,16 @@ Public Module Server
             If p.StartsWith("/wt/") AndAlso p.EndsWith(".gz") Then txt = Path.Combine(args(1), p.Substring(4, p.Length - 7) & ".txt")
             If p = "/pub/666.php" Then
                 ctx.Response.StatusCode = 200
-            ElseIf File.Exists(txt) OrElse File.Exists(Path.ChangeExtension(txt, "gz")) Then
+            ElseIf File.Exists(Path.ChangeExtension(txt, "gz")) Then
+                Dim body = File.ReadAllBytes(Path.ChangeExtension(txt, "gz"))
+                ctx.Response.ContentLength64 = body.Length
+                ctx.Response.OutputStream.Write(body, 0, body.Length)
+            ElseIf File.Exists(txt) Then
                 Dim gz As New MemoryStream()
-                If File.Exists(Path.ChangeExtension(txt, "gz")) Then
-                    gz = New MemoryStream(File.ReadAllBytes(Path.ChangeExtension(txt, "gz")))
-                Else
-                    Using zip As New Compression.GZipStream(gz, Compression.CompressionMode.Compress)
-                        Dim data = File.ReadAllBytes(txt)
-                        zip.Write(data, 0, data.Length)
-                    End Using
-                End If
+                Using zip As New Compression.GZipStream(gz, Compression.CompressionMode.Compress)
+                    Dim data = File.ReadAllBytes(txt)
+                    zip.Write(data, 0, data.Length)
+                End Using
                 Dim body = gz.ToArray()
                 ctx.Response.ContentLength64 = body.Length
                 ctx.Response.OutputStream.Write(body, 0, body.Length)
