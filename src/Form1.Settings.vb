@@ -34,15 +34,14 @@ Partial Public Class Form1
     Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
 
     Private Sub scrOpr()
-        ' The names are swapped: rsx holds the working-area height and rsy the width.
-        Dim rsx As Integer = Screen.PrimaryScreen.WorkingArea.Height
-        Dim rsy As Integer = Screen.PrimaryScreen.WorkingArea.Width
+        Dim rsy As Integer = Screen.PrimaryScreen.WorkingArea.Height
+        Dim rsx As Integer = Screen.PrimaryScreen.WorkingArea.Width
 
         ' The blocks below are independent Ifs, so several can run and the last matching one wins.
         ' For example, a working area matching the first block plus razmer = 2 applies the first
         ' layout and then overwrites it with the second. With razmer = 0 only an exact
         ' working-area match changes anything.
-        If (rsx = 294 And rsy = 240) Or (c_op.razmer = 1) Then
+        If (rsy = 294 And rsx = 240) Or (c_op.razmer = 1) Then
             ListView1.Columns(1).Width = 92
             PictureBox1.Location = New System.Drawing.Point(70, 0)
             ImageList1.ImageSize = New System.Drawing.Size(100, 15)
@@ -56,7 +55,7 @@ Partial Public Class Form1
             ListBox3.Size = New System.Drawing.Size(234, 184)   'Расписание
         End If
 
-        If (rsx = 588 And rsy = 480) Or (c_op.razmer = 2) Then
+        If (rsy = 588 And rsx = 480) Or (c_op.razmer = 2) Then
             ListView1.Columns(1).Width = 184
             PictureBox1.Location = New System.Drawing.Point(140, 0)
             ImageList1.ImageSize = New System.Drawing.Size(200, 30)
@@ -70,7 +69,7 @@ Partial Public Class Form1
             ListBox3.Size = New System.Drawing.Size(468, 368)   'Расписание
         End If
 
-        If (rsx = 374 And rsy = 240) Or (c_op.razmer = 3) Then
+        If (rsy = 374 And rsx = 240) Or (c_op.razmer = 3) Then
             ListView1.Columns(1).Width = 92
             PictureBox1.Location = New System.Drawing.Point(70, 0)
             ImageList1.ImageSize = New System.Drawing.Size(100, 15)
@@ -83,7 +82,7 @@ Partial Public Class Form1
             ListBox2.Size = New System.Drawing.Size(234, 277)   'События
             ListBox3.Size = New System.Drawing.Size(234, 262)   'Расписание
         End If
-        If (rsx = 748 And rsy = 480) Or (c_op.razmer = 4) Then
+        If (rsy = 748 And rsx = 480) Or (c_op.razmer = 4) Then
             ListView1.Columns(1).Width = 184
             PictureBox1.Location = New System.Drawing.Point(140, 0)
             ImageList1.ImageSize = New System.Drawing.Size(200, 30)
@@ -98,7 +97,7 @@ Partial Public Class Form1
         End If
 
         '320*240
-        If (rsx = 214 And rsy = 320) Or (c_op.razmer = 5) Then
+        If (rsy = 214 And rsx = 320) Or (c_op.razmer = 5) Then
             ' This layout leaves ImageList1.ImageSize unchanged, so it keeps whatever size the
             ' designer or an earlier block set.
             ListView1.Columns(1).Width = 170
@@ -113,7 +112,7 @@ Partial Public Class Form1
             ListBox3.Size = New System.Drawing.Size(314, 106)
         End If
         '320*480
-        If (rsx = 428 And rsy = 640) Or (c_op.razmer = 6) Then
+        If (rsy = 428 And rsx = 640) Or (c_op.razmer = 6) Then
             ListView1.Columns(1).Width = 340
             ImageList1.ImageSize = New System.Drawing.Size(200, 30)
             PictureBox1.Location = New System.Drawing.Point(220, 0)
@@ -127,7 +126,7 @@ Partial Public Class Form1
             ListBox3.Size = New System.Drawing.Size(628, 212)
         End If
         '400*240
-        If (rsx = 214 And rsy = 400) Or (c_op.razmer = 7) Then
+        If (rsy = 214 And rsx = 400) Or (c_op.razmer = 7) Then
             ListView1.Columns(1).Width = 212
             ImageList1.ImageSize = New System.Drawing.Size(100, 15)
             PictureBox1.Location = New System.Drawing.Point(150, 0)
@@ -141,7 +140,7 @@ Partial Public Class Form1
             ListBox3.Size = New System.Drawing.Size(394, 106)
         End If
         '800*480
-        If (rsx = 428 And rsy = 800) Or (c_op.razmer = 8) Then
+        If (rsy = 428 And rsx = 800) Or (c_op.razmer = 8) Then
             ListView1.Columns(1).Width = 425
             ImageList1.ImageSize = New System.Drawing.Size(200, 30)
             PictureBox1.Location = New System.Drawing.Point(300, 0)
