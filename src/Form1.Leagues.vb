@@ -261,7 +261,6 @@ Partial Public Class Form1
     ''' swallowed, and Abort runs in Finally either way. obnov calls this before any download.
     ''' </summary>
     Private Function rabLisite() As Boolean
-        Dim res As Boolean = True
         Dim wrq As HttpWebRequest
         wrq = DirectCast(WebRequest.Create(Gsite & "/pub/666.php?jopa=wt"), HttpWebRequest)
         Try
@@ -271,7 +270,7 @@ Partial Public Class Form1
             wrq.Abort()
         End Try
 
-        Return res
+        Return True
     End Function
 
     ''' <summary>
@@ -347,12 +346,9 @@ Partial Public Class Form1
 
         st.Text = "Состоявшиеся игры"
         st.MenuItem2.Enabled = False
-        Dim six As Single
 
         ' Font size 7 for the list; the face and style are kept.
-        six = 7
-
-        st.ListBox1.Font = New System.Drawing.Font(st.ListBox1.Font.Name, six, st.ListBox1.Font.Style)
+        st.ListBox1.Font = New System.Drawing.Font(st.ListBox1.Font.Name, 7, st.ListBox1.Font.Style)
 
 
         ' The dialog opens only when at least one line was added.

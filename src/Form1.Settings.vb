@@ -231,7 +231,7 @@ Partial Public Class Form1
         Else
             CheckBox1.Checked = True : TextBox1.Text = Str(c_op.autoobnov)
             ' autoobnov is in minutes. For example, 5 gives an interval of 5 * 60000 = 300000 ms.
-            Timer1.Enabled = True : Timer1.Interval = Int(c_op.autoobnov * 60000)
+            Timer1.Enabled = True : Timer1.Interval = c_op.autoobnov * 60000
         End If
 
         ' A setting outside a combo's item range makes SelectedIndex throw. The Catch then shows
@@ -350,8 +350,7 @@ Partial Public Class Form1
         ' NHL files live in a "statNHL" folder; all other leagues use "stat".
         If vl = 2 Then razdel = "NHL"
         If Not File.Exists(dir + "/" + sezon + "/stat" + razdel + "/" + filename + ".txt") Then  'файла нету
-            ' 6 is the Yes result of a Yes/No message box.
-            If MsgBox("Загрузить?", vbYesNo, "статистика отсутствует") = 6 Then
+            If MsgBox("Загрузить?", vbYesNo, "статистика отсутствует") = MsgBoxResult.Yes Then
                 System.IO.Directory.CreateDirectory(dir + "/" + sezon + "/stat" + razdel)
 
                 ' Fails if rabLisite returns False or the download or unpack fails. On failure,
@@ -382,8 +381,7 @@ Partial Public Class Form1
             End Using
             vvv.Text = "Статистика"
             vvv.MenuItem2.Enabled = True
-            Dim sz As Single = 8
-            vvv.ListBox1.Font = New System.Drawing.Font(vvv.ListBox1.Font.Name, sz, vvv.ListBox1.Font.Style)
+            vvv.ListBox1.Font = New System.Drawing.Font(vvv.ListBox1.Font.Name, 8, vvv.ListBox1.Font.Style)
             ' Cancelling the dialog deletes the cached file, so the next time this match is picked
             ' it asks to download again.
             If (vvv.ShowDialog() = Windows.Forms.DialogResult.Cancel) Then

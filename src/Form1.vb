@@ -54,7 +54,7 @@ Partial Public Class Form1
             zipStream.Position = 0
 
             'Create Gzip Object & read zipped Bytes.
-            Dim offset, totalCount As Integer
+            Dim offset As Integer
             Dim Gzstream As New IO.Compression.GZipStream(zipStream, IO.Compression.CompressionMode.Decompress)
             ' The output buffer starts at twenty times the compressed length plus one byte and doubles
             ' whenever the next read might not fit; the whole decompressed result is held here
@@ -65,8 +65,6 @@ Partial Public Class Form1
             FileOpen = New IO.FileStream(Mid(filename, 1, Len(filename) - 2) & "txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
             'Writing the decompressed Byte in the file
             offset = 0
-
-            totalCount = 0
             Do
                 ' Reads up to 100 bytes per pass, appending at offset, until the stream reports
                 ' zero bytes, which marks the end of the data.
@@ -76,10 +74,9 @@ Partial Public Class Form1
                     Exit Do
                 End If
                 offset += bytesRead
-                totalCount += bytesRead
             Loop
 
-            FileOpen.Write(tmpByte, 0, totalCount)
+            FileOpen.Write(tmpByte, 0, offset)
             Gzstream.Close()
             FileOpen.Close()
             zipStream.Close()
@@ -360,7 +357,7 @@ Partial Public Class Form1
         regKey = Microsoft.Win32.Registry.LocalMachine
         regKey1 = regKey.OpenSubKey("Software\symevio\wt")
         If regKey1 Is Nothing Then Return kname
-        zam_nam = CStr(regKey1.GetValue(kname, kname))
+        zam_nam = regKey1.GetValue(kname, kname)
         regKey1.Flush()
         regKey.Flush()
         regKey1.Close()
