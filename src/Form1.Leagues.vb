@@ -299,12 +299,12 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Lists what changed in an update: goMas and loMas are the games and standings held before it,
-    ''' nMas and nMas2 the ones loaded after it. Game rows are matched by index, so both games
-    ''' tables must list games in the same order, and nMas needs at least as many rows as goMas. For
+    ''' gnMas and lnMas the ones loaded after it. Game rows are matched by index, so both games
+    ''' tables must list games in the same order, and gnMas needs at least as many rows as goMas. For
     ''' each team found in both standings by column 0, it adds the old and new column 2 values
     ''' marked оч, then every changed game that has the team in column 1 or 2.
     ''' </summary>
-    Private Sub delta(ByVal goMas As massiv, ByVal nMas As massiv, ByVal loMas As massiv, ByVal nMas2 As massiv)
+    Private Sub delta(ByVal goMas As massiv, ByVal gnMas As massiv, ByVal loMas As massiv, ByVal lnMas As massiv)
 
         Dim st As New statistica
         st.ListBox1.Items.Clear()
@@ -317,7 +317,7 @@ Partial Public Class Form1
         For i = 0 To goMas.raz
             ' A game counts as changed when any of columns 3, 4 or 5 differs; Or evaluates all
             ' three comparisons.
-            If goMas.mas(3, i) <> nMas.mas(3, i) Or goMas.mas(4, i) <> nMas.mas(4, i) Or goMas.mas(5, i) <> nMas.mas(5, i) Then
+            If goMas.mas(3, i) <> gnMas.mas(3, i) Or goMas.mas(4, i) <> gnMas.mas(4, i) Or goMas.mas(5, i) <> gnMas.mas(5, i) Then
                 Try
                     ReDim Preserve sostoyavshiesia(UBound(sostoyavshiesia) + 1)
                 Catch err As Exception
@@ -329,12 +329,12 @@ Partial Public Class Form1
         Next
 
         For i = 0 To loMas.raz
-            For ii = 0 To nMas2.raz
-                If loMas.mas(0, i) = nMas2.mas(0, ii) Then
-                    st.ListBox1.Items.Add("    " & loMas.mas(0, i) & " " & loMas.mas(2, i) & "оч-" & nMas2.mas(2, ii) & "оч")
+            For ii = 0 To lnMas.raz
+                If loMas.mas(0, i) = lnMas.mas(0, ii) Then
+                    st.ListBox1.Items.Add("    " & loMas.mas(0, i) & " " & loMas.mas(2, i) & "оч-" & lnMas.mas(2, ii) & "оч")
                     For iii = 0 To UBound(sostoyavshiesia)
-                        If nMas.mas(1, sostoyavshiesia(iii)) = loMas.mas(0, i) Or nMas.mas(2, sostoyavshiesia(iii)) = loMas.mas(0, i) Then
-                            st.ListBox1.Items.Add(nMas.mas(1, sostoyavshiesia(iii)) & "-" & nMas.mas(2, sostoyavshiesia(iii)) & " " & nMas.mas(3, sostoyavshiesia(iii)) & "-" & nMas.mas(4, sostoyavshiesia(iii)) & " " & nMas.mas(5, sostoyavshiesia(iii)))
+                        If gnMas.mas(1, sostoyavshiesia(iii)) = loMas.mas(0, i) Or gnMas.mas(2, sostoyavshiesia(iii)) = loMas.mas(0, i) Then
+                            st.ListBox1.Items.Add(gnMas.mas(1, sostoyavshiesia(iii)) & "-" & gnMas.mas(2, sostoyavshiesia(iii)) & " " & gnMas.mas(3, sostoyavshiesia(iii)) & "-" & gnMas.mas(4, sostoyavshiesia(iii)) & " " & gnMas.mas(5, sostoyavshiesia(iii)))
                         End If
                     Next
                     ' Stops at the first matching team in the new standings, so each old team is

@@ -316,8 +316,8 @@ Partial Public Class Form1
         Dim ispst As String 'Исправленная строка
         ' DoEvents lets the wait cursor appear before the blocking file and network work.
         Cursor.Current = Cursors.WaitCursor : Application.DoEvents()
-        Dim vvv As New statistica
-        vvv.ListBox1.Items.Clear()
+        Dim st As New statistica
+        st.ListBox1.Items.Clear()
         Dim tdat As String
         Dim tnazv As String
         Dim tlen As Integer
@@ -374,17 +374,17 @@ Partial Public Class Form1
                     ' end-of-file pass adds nothing and the loop then stops.
                     ispst = Trim(s)
                     If ispst <> "" Then
-                        vvv.ListBox1.Items.Add(ispst)
+                        st.ListBox1.Items.Add(ispst)
                     End If
                 Loop Until s Is Nothing
                 Cursor.Current = Cursors.Default : Application.DoEvents()
             End Using
-            vvv.Text = "Статистика"
-            vvv.MenuItem2.Enabled = True
-            vvv.ListBox1.Font = New System.Drawing.Font(vvv.ListBox1.Font.Name, 8, vvv.ListBox1.Font.Style)
+            st.Text = "Статистика"
+            st.MenuItem2.Enabled = True
+            st.ListBox1.Font = New System.Drawing.Font(st.ListBox1.Font.Name, 8, st.ListBox1.Font.Style)
             ' Cancelling the dialog deletes the cached file, so the next time this match is picked
             ' it asks to download again.
-            If (vvv.ShowDialog() = Windows.Forms.DialogResult.Cancel) Then
+            If (st.ShowDialog() = Windows.Forms.DialogResult.Cancel) Then
                 File.Delete(dir + "/" + sezon + "/stat" + razdel + "/" + filename + ".txt")
                 MsgBox("Файл статистики удален. Выберите матч заново")
             End If

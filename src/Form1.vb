@@ -370,15 +370,15 @@ Partial Public Class Form1
     Public Function poff(ByVal mass As massiv, ByVal raund As String)
         ListBox3.Items.Clear()
         If ComboBox4.Items.Count = 0 Then ComboBox4.Items.Add("Все")
-        Dim boll As Boolean
+        Dim IsAdd As Boolean
         Dim i, j As Integer
         Dim st As String
         For i = 0 To mass.raz
-            boll = True
+            IsAdd = True
             For j = 0 To ComboBox4.Items.Count - 1
-                If ComboBox4.Items.Item(j) = mass.mas(1, i) Then boll = False
+                If ComboBox4.Items.Item(j) = mass.mas(1, i) Then IsAdd = False
             Next
-            If boll = True Then ComboBox4.Items.Add(mass.mas(1, i))
+            If IsAdd = True Then ComboBox4.Items.Add(mass.mas(1, i))
             If raund = "Все" Then
 
                 ' Each line shows column 0, the two teams from columns 2 and 3, the score from
