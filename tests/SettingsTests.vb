@@ -1,4 +1,4 @@
-''' <summary>Jobs 6 and 9 to 14: round filter, playoff statistics, screen size, settings, column widths, season, view, exit.</summary>
+''' <summary>Round filter, playoff statistics, screen size, settings, column widths, season, view, exit.</summary>
 Public Class SettingsTests
 
     <Fact> Public Sub RoundPickListsThatRoundsSeries()

@@ -1,4 +1,4 @@
-''' <summary>Jobs 7 to 9 against the stand-in server: update a league, update all, game statistics.</summary>
+''' <summary>Against the stand-in server: update a league, update all, game statistics.</summary>
 Public Class UpdateTests
 
     <Fact> Public Sub UpdateDownloadsShowsAndListsTheChanges()

@@ -1,4 +1,4 @@
-''' <summary>Jobs 1 to 5: start, league view, games of a date, division filter, a team's games.</summary>
+''' <summary>Start, league view, games of a date, division filter, a team's games.</summary>
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 Public Class ViewTests
 
