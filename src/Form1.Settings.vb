@@ -444,7 +444,7 @@ Partial Public Class Form1
         Dim skey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software", True).CreateSubKey("symevio\wt")
         Dim names() As String = {"vseligi", "statistika", "khl", "nhl", "vrl", "mhl", "hsm", "wm5", "shs"}
         Dim boxes() As CheckBox = {CheckBox2, CheckBox3, CheckBox4, CheckBox5, CheckBox6, CheckBox7, CheckBox8, CheckBox9, CheckBox10}
-        For i As Integer = 0 To 8
+        For i As Integer = 0 To UBound(names)
             skey.SetValue(names(i), IIf(boxes(i).Checked, "1", "0"))
         Next
         skey.SetValue("autoobnov", IIf(CheckBox1.Checked, Trim(Str(Val(TextBox1.Text))), "0"))
